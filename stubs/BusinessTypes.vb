@@ -1,5 +1,6 @@
 ' Stand-ins for the business framework's smaller types that src/ names: the collections that a
-' business object's shared constructor fills, its designer attribute, and its event arguments.
+' business object's shared constructor fills, its designer attribute, its broken rules and its
+' event arguments.
 Imports System.Collections.ObjectModel
 Imports MicroFour.StrataFrame.Security
 
@@ -34,6 +35,16 @@ Namespace Business
 
     Public Class CheckRulesEventArgs
         Inherits EventArgs
+    End Class
+
+    Public Class BrokenRule
+        Public ReadOnly FieldName As String
+        Public ReadOnly Message As String
+
+        Public Sub New(ByVal FieldName As String, ByVal Message As String)
+            Me.FieldName = FieldName
+            Me.Message = Message
+        End Sub
     End Class
 
     Public MustInherit Class CheckFieldSecurityEventArgsBase
