@@ -1123,9 +1123,9 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
 			' shared flag to True. The first read in the application domain returns False, and
 			' every later read on any CustomersBO returns True. A debugger watch on it counts as
 			' that first read.
-			Dim tempResult As Boolean = _AreCustomDescriptorsEvaluated
+			Dim wasEvaluated As Boolean = _AreCustomDescriptorsEvaluated
 			_AreCustomDescriptorsEvaluated = True
-			Return tempResult
+			Return wasEvaluated
 		End Get
 	End Property
 	''' <summary>
