@@ -154,11 +154,10 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
 
 #Region " Convenience Methods "
 	''' <summary>
-	''' Casting the field to System.Enum routes the call to the base overload that takes a field
-	''' enum rather than a name.
+	''' The field goes to the base overload that takes a field enum rather than a name.
 	''' </summary>
 	Protected Overloads Sub AddBrokenRule(ByVal Field As CustomersBOFieldNames, ByVal ErrorMessage As String)
-		MyBase.AddBrokenRule(DirectCast(Field, System.Enum), ErrorMessage)
+		MyBase.AddBrokenRule(Field, ErrorMessage)
 	End Sub
 
 	''' <summary>
@@ -172,7 +171,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms
 	Protected Overloads Sub AddBrokenRuleByKey(ByVal Field As CustomersBOFieldNames, ByVal ErrorMessageKey As String)
 		' This is the same routing as the enum AddBrokenRule overload; ErrorMessageKey is passed
 		' on as given.
-		MyBase.AddBrokenRuleByKey(DirectCast(Field, System.Enum), ErrorMessageKey)
+		MyBase.AddBrokenRuleByKey(Field, ErrorMessageKey)
 	End Sub
 
 	Protected Overloads Sub AddBrokenRuleByKey(ByVal FieldName As String, ByVal ErrorMessageKey As String)
